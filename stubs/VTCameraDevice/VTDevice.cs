@@ -65,7 +65,8 @@ namespace VTCameraDevice
         /// <summary>
         /// Waits for the next frame time and returns the frame, 3 bytes a pixel (blue, green, red),
         /// rows from the top. The scene: red rises from left to right, green from top to bottom,
-        /// and blue stripes move a little each frame; the light is warm (less blue, less red).
+        /// and blue stripes move a little each frame; the light is tinted (less red, still less blue),
+        /// so that white balance has work to do.
         /// </summary>
         public byte[] ReadFrame(out int width, out int height)
         {
