@@ -11,6 +11,7 @@ namespace TelsaZo
     {
         readonly BinaryWriter m_Out;
         readonly int m_Width, m_Height, m_Stride;
+        readonly byte[] m_Padding;
         int m_Frames;
 
         public AviWriter(string path, int width, int height, int framesPerSecond)
@@ -18,6 +19,7 @@ namespace TelsaZo
             m_Width = width;
             m_Height = height;
             m_Stride = (width * 3 + 3) & ~3;
+            m_Padding = new byte[m_Stride - width * 3];
             int frameSize = m_Stride * height;
             m_Out = new BinaryWriter(File.Create(path));
 
@@ -45,7 +47,7 @@ namespace TelsaZo
             for (int y = height - 1; y >= 0; y--)
             {
                 m_Out.Write(data, y * width * 3, width * 3);
-                m_Out.Write(new byte[m_Stride - width * 3]);
+                m_Out.Write(m_Padding);
             }
             m_Frames++;
         }
@@ -90,9 +92,9 @@ namespace TelsaZo
             }
         }
 
-        void Patch(long position, int value)
+        void Patch(int position, int value)
         {
-            m_Out.Seek((int)position, SeekOrigin.Begin);
+            m_Out.Seek(position, SeekOrigin.Begin);
             m_Out.Write(value);
         }
     }

@@ -18,7 +18,7 @@ namespace TelsaZo
     {
         /// <summary>Auto exposure aims the picture's mean brightness at this level.</summary>
         const double AE_TARGET = 128;
-        const int MAX_EXPOSURE = 5000, MAX_COLOR_GAIN = 511, FRAMES_PER_SECOND = 30;
+        const int MAX_EXPOSURE = 5000, MAX_COLOR_GAIN = 511;
 
         public int m_nR, m_nG, m_nB, m_nContrast;
         /// <summary>The largest offsets that the current resolution allows.</summary>
@@ -35,9 +35,12 @@ namespace TelsaZo
         Thread m_Thread;
         AviWriter m_Avi;
         volatile bool m_bPlaying, m_bDoAE, m_bDoAWB, m_bCrossLine, m_bStretch, m_bShowing;
-        /// <summary>The last frame, as processed (3 bytes a pixel, rows from the top).</summary>
-        byte[] m_Frame;
-        int m_FrameWidth, m_FrameHeight, m_nFrames;
+        /// <summary>
+        /// The last frame, as processed (3 bytes a pixel, rows from the top), with its width and
+        /// height: one reference, so that Snap never pairs a frame with another frame's size.
+        /// </summary>
+        Tuple<byte[], int, int> m_Frame;
+        int m_nFrames;
 
         public CVT_Camera(IntPtr hwnd)
         {
@@ -203,12 +206,12 @@ namespace TelsaZo
         /// <summary>Saves the current frame as name plus ".bmp" or ".jpg", by m_ImageType.</summary>
         public void Snap(string name)
         {
-            byte[] frame = m_Frame;
+            Tuple<byte[], int, int> frame = m_Frame;
             if (frame == null)
             {
                 return;
             }
-            using (Bitmap bitmap = ToBitmap(frame, m_FrameWidth, m_FrameHeight))
+            using (Bitmap bitmap = ToBitmap(frame.Item1, frame.Item2, frame.Item3))
             {
                 if (m_ImageType == VTIMAGETYPR.JPG)
                 {
@@ -227,7 +230,7 @@ namespace TelsaZo
             lock (m_CapLock)
             {
                 Capture2AVIStop();
-                m_Avi = new AviWriter(name, m_Device.Width, m_Device.Height, FRAMES_PER_SECOND);
+                m_Avi = new AviWriter(name, m_Device.Width, m_Device.Height, VTDevice.FramesPerSecond);
             }
         }
 
@@ -264,9 +267,7 @@ namespace TelsaZo
                     WhiteBalance(raw);
                 }
                 byte[] frame = Process(raw, width, height);
-                m_FrameWidth = width;
-                m_FrameHeight = height;
-                m_Frame = frame;
+                m_Frame = Tuple.Create(frame, width, height);
                 Interlocked.Increment(ref m_nFrames);
                 lock (m_CapLock)
                 {

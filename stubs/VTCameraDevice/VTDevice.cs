@@ -26,7 +26,7 @@ namespace VTCameraDevice
             ("VTF1400CF", new[] { new Size(1392, 1040), new Size(1280, 960), new Size(640, 480) }),
         };
 
-        const int FramesPerSecond = 30;
+        public const int FramesPerSecond = 30;
 
         public readonly string Model;
         public readonly Size[] Resolutions;
