@@ -50,8 +50,8 @@ namespace TelsaZo
         }
         public void refCamInfo()
         {
-            // Widens the designer limits for two camera types. It runs last in Load, after the
-            // Values were already assigned under the narrower limits.
+            // Widens the designer limits for two camera types. Load runs it before it assigns the
+            // Values.
             if (m_Camera.GetCamType() == VTCAMERA.MicroUH1200C || m_Camera.GetCamType() == VTCAMERA.MicroUH600C)
             {
                 EDIT_CONTRAST.Maximum = 63;
@@ -88,26 +88,6 @@ namespace TelsaZo
                 COMBO_RESOLUTION.SelectedIndex = 0;
             }
 
-            // Each Value assignment below fires its ValueChanged handler, which writes the value
-            // back to the camera. NumericUpDown throws ArgumentOutOfRangeException if the value is
-            // outside the designer's Minimum and Maximum at this point.
-            EDIT_CONTRAST.Value = m_Camera.m_nContrast;
-
-            EDIT_RED.Value = m_Camera.m_nR;
-            EDIT_GREEN.Value = m_Camera.m_nG;
-            EDIT_BLUE.Value = m_Camera.m_nB;
-
-            EDIT_EXPOSURE.Value = CapInfo.Exposure;
-            // Must fit the designer range of 1 to 63 here, because the per-type maxima for gain
-            // are only raised further down.
-            EDIT_GAIN_ALL.Value = CapInfo.Gain[0];
-
-            COMBO_IMG_TYPE.SelectedIndex = (int)m_Camera.m_ImageType;
-            COMBO_FLIP.SelectedIndex = (int)m_Camera.m_FlipMode;
-            COMBO_COLOR.SelectedIndex = (int)m_Camera.m_ColorMode;
-            EDIT_OFFSET_X.Value = CapInfo.OffsetX;
-            EDIT_OFFSET_Y.Value = CapInfo.OffsetY;
-
             // On this type, Offset X is reused as an AD value from 0 to 255, and Offset Y is
             // hidden.
             if (m_Camera.GetCamType() == VTCAMERA.VTCCD140C)
@@ -135,6 +115,24 @@ namespace TelsaZo
             }
 
             refCamInfo();
+
+            // Each Value assignment below fires its ValueChanged handler, which writes the value
+            // back to the camera. They come after the per-type maxima above, because NumericUpDown
+            // throws ArgumentOutOfRangeException if the value is outside its Minimum and Maximum.
+            EDIT_CONTRAST.Value = m_Camera.m_nContrast;
+
+            EDIT_RED.Value = m_Camera.m_nR;
+            EDIT_GREEN.Value = m_Camera.m_nG;
+            EDIT_BLUE.Value = m_Camera.m_nB;
+
+            EDIT_EXPOSURE.Value = CapInfo.Exposure;
+            EDIT_GAIN_ALL.Value = CapInfo.Gain[0];
+
+            COMBO_IMG_TYPE.SelectedIndex = (int)m_Camera.m_ImageType;
+            COMBO_FLIP.SelectedIndex = (int)m_Camera.m_FlipMode;
+            COMBO_COLOR.SelectedIndex = (int)m_Camera.m_ColorMode;
+            EDIT_OFFSET_X.Value = CapInfo.OffsetX;
+            EDIT_OFFSET_Y.Value = CapInfo.OffsetY;
         }
 
         private void VIDEO_START_Click(object sender, EventArgs e)
@@ -157,17 +155,16 @@ namespace TelsaZo
             if (m_Camera.IsPlaying())
             {
                 String szFilename;
-                // Fields are not zero-padded, so different times can give the same name. For
-                // example, month 1 day 12 and month 11 day 2 both add "112". The path is relative
-                // to the working directory.
+                // Fields are zero-padded, so different times give different names. The path is
+                // relative to the working directory.
                 szFilename = "Video_";
                 DateTime dateTime = System.DateTime.Now;
                 szFilename += dateTime.Year.ToString();
-                szFilename += dateTime.Month.ToString();
-                szFilename += dateTime.Day.ToString();
-                szFilename += dateTime.Hour.ToString();
-                szFilename += dateTime.Minute.ToString();
-                szFilename += dateTime.Second.ToString();
+                szFilename += dateTime.Month.ToString("00");
+                szFilename += dateTime.Day.ToString("00");
+                szFilename += dateTime.Hour.ToString("00");
+                szFilename += dateTime.Minute.ToString("00");
+                szFilename += dateTime.Second.ToString("00");
                 szFilename += ".avi";
                 m_Camera.Capture2AVI(szFilename);
                 VIDEO_CAP_START.Checked = m_Camera.IsDoingCap();
@@ -191,11 +188,11 @@ namespace TelsaZo
                 szFilename = "Shot_";
                 DateTime dateTime = System.DateTime.Now;
                 szFilename += dateTime.Year.ToString();
-                szFilename += dateTime.Month.ToString();
-                szFilename += dateTime.Day.ToString();
-                szFilename += dateTime.Hour.ToString();
-                szFilename += dateTime.Minute.ToString();
-                szFilename += dateTime.Second.ToString();
+                szFilename += dateTime.Month.ToString("00");
+                szFilename += dateTime.Day.ToString("00");
+                szFilename += dateTime.Hour.ToString("00");
+                szFilename += dateTime.Minute.ToString("00");
+                szFilename += dateTime.Second.ToString("00");
                 // No extension is added here.
                 m_Camera.Snap(szFilename);
             }
@@ -261,12 +258,15 @@ namespace TelsaZo
             CapInfoStruct CapInfo = new CapInfoStruct();
             CapInfo = m_Camera.GetCapInfo();
 
-            // Values are assigned before the new maxima, so they must fit the previous Maximum or
-            // NumericUpDown throws.
+            // The new maxima come before the values, which NumericUpDown requires to fit them. On
+            // VTCCD140C, Offset X keeps its AD range and Offset Y stays hidden, as Load set them.
+            if (m_Camera.GetCamType() != VTCAMERA.VTCCD140C)
+            {
+                EDIT_OFFSET_X.Maximum = m_Camera.m_Xoff;
+                EDIT_OFFSET_Y.Maximum = m_Camera.m_Yoff;
+            }
             EDIT_OFFSET_X.Value = CapInfo.OffsetX;
             EDIT_OFFSET_Y.Value = CapInfo.OffsetY;
-            EDIT_OFFSET_X.Maximum = m_Camera.m_Xoff;
-            EDIT_OFFSET_Y.Maximum = m_Camera.m_Yoff;
         }
 
         private void EDIT_CONTRAST_ValueChanged(object sender, EventArgs e)

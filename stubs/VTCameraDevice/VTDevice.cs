@@ -15,6 +15,9 @@ namespace VTCameraDevice
         /// </summary>
         public static string SimulatedModel = Environment.GetEnvironmentVariable("VT_CAMERA_MODEL") ?? "MicroUH1200C";
 
+        /// <summary>The overall gain that the next device opened starts with, as a camera keeps it.</summary>
+        public static int SimulatedGain = 16;
+
         /// <summary>Per model: the full sensor size first, then the smaller windows.</summary>
         static readonly (string Model, Size[] Sizes)[] Models =
         {
@@ -34,7 +37,7 @@ namespace VTCameraDevice
 
         /// <summary>The registers; frames are computed from their values when each frame starts.</summary>
         public int Width, Height, OffsetX, OffsetY;
-        public int Exposure = 100, Gain = 16, GainR = 64, GainG = 64, GainB = 64, Contrast = 16;
+        public int Exposure = 100, Gain = SimulatedGain, GainR = 64, GainG = 64, GainB = 64, Contrast = 16;
 
         readonly Stopwatch m_Clock = Stopwatch.StartNew();
         long m_NextFrameMs;

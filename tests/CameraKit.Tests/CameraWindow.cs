@@ -13,14 +13,15 @@ using Xunit;
 
 namespace CameraKit.Tests
 {
-    /// <summary>MainForm as Program starts it, shown under Xvfb, with the simulated camera of a chosen model.</summary>
+    /// <summary>MainForm as Program starts it, shown under Xvfb, with the simulated camera of a chosen model and start gain.</summary>
     sealed class CameraWindow : IDisposable
     {
         public readonly MainForm Form;
 
-        public CameraWindow(string model = "MicroUH1200C")
+        public CameraWindow(string model = "MicroUH1200C", int gain = 16)
         {
             VTDevice.SimulatedModel = model;
+            VTDevice.SimulatedGain = gain;
             Form = new MainForm();
             Form.Show();
             Application.DoEvents();

@@ -9,19 +9,20 @@ namespace CameraKit.Tests
     public class MainFormTests
     {
         [Theory]
-        [InlineData("VTCCD140C", 32, 6000, 63, "AD")]
-        [InlineData("MicroUH1200C", 63, 511, 1957, "Offset X")]
-        [InlineData("VT120C_FPGA", 32, 6000, 255, "Offset X")]
-        [InlineData("VTF1400CF", 32, 6000, 64, "Offset X")]
-        public void StartFillsResolutionsAndBoxesAndModelRanges(string model, int contrastMax, int redMax, int gainMax, string offsetXLabel)
+        [InlineData("VTCCD140C", 32, 6000, 63, "AD", 16)]
+        [InlineData("MicroUH1200C", 63, 511, 1957, "Offset X", 1000)]
+        [InlineData("VT120C_FPGA", 32, 6000, 255, "Offset X", 200)]
+        [InlineData("VTF1400CF", 32, 6000, 64, "Offset X", 64)]
+        public void StartFillsResolutionsAndBoxesAndModelRanges(string model, int contrastMax, int redMax, int gainMax, string offsetXLabel, int gain)
         {
-            using (var window = new CameraWindow(model))
+            // A gain above the designer's 63 fits only the model's own range.
+            using (var window = new CameraWindow(model, gain))
             {
                 var sizes = window.Get<ComboBox>("COMBO_RESOLUTION");
                 Assert.Equal(window.Device.Resolutions.Length, sizes.Items.Count);
                 Assert.Equal(window.Device.SensorWidth + "x" + window.Device.SensorHeight, sizes.Text);
                 Assert.Equal(window.Device.SensorWidth, window.Device.Width);
-                Assert.Equal(new decimal[] { 16, 100, 64, 16 },
+                Assert.Equal(new decimal[] { 16, 100, 64, gain },
                     new[] { window.Box("EDIT_CONTRAST").Value, window.Box("EDIT_EXPOSURE").Value, window.Box("EDIT_RED").Value, window.Box("EDIT_GAIN_ALL").Value });
                 Assert.Equal(new decimal[] { contrastMax, redMax, gainMax },
                     new[] { window.Box("EDIT_CONTRAST").Maximum, window.Box("EDIT_RED").Maximum, window.Box("EDIT_GAIN_ALL").Maximum });
@@ -54,18 +55,21 @@ namespace CameraKit.Tests
             }
         }
 
-        [Fact]
-        public void ResolutionChangeGivesFramesOfThatSizeAndNewOffsetMaxima()
+        [Theory]
+        [InlineData("MicroUH1200C", 1280 - 640, 1024 - 480)]
+        [InlineData("VTCCD140C", 255, 1)]
+        public void ResolutionChangeGivesFramesOfThatSizeAndNewOffsetMaxima(string model, int offsetXMax, int offsetYMax)
         {
-            using (var window = new CameraWindow())
+            // On VTCCD140C Offset X is the AD value, whose range does not change with the size.
+            using (var window = new CameraWindow(model))
             {
                 window.Click("VIDEO_START");
                 window.NextFrame();
                 window.Get<ComboBox>("COMBO_RESOLUTION").SelectedItem = "640x480";
                 Assert.True(CameraWindow.Until(() => window.View.Image.Size == new Size(640, 480)), "no 640x480 frame");
                 Assert.Equal(new Size(640, 480), window.View.Size);
-                Assert.Equal(1280 - 640, window.Box("EDIT_OFFSET_X").Maximum);
-                Assert.Equal(1024 - 480, window.Box("EDIT_OFFSET_Y").Maximum);
+                Assert.Equal(offsetXMax, window.Box("EDIT_OFFSET_X").Maximum);
+                Assert.Equal(offsetYMax, window.Box("EDIT_OFFSET_Y").Maximum);
             }
         }
 
