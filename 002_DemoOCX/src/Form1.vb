@@ -102,6 +102,12 @@ Public Class Form1
         ' Any bit depth other than 8 is written as 24-bit RGB.
         If (_nBit = 8) Then
             myBitmap = New Bitmap(_Width, _Height, System.Drawing.Imaging.PixelFormat.Format8bppIndexed)
+            ' An 8-bit frame is monochrome, so its palette is the 256 gray levels.
+            Dim palette As System.Drawing.Imaging.ColorPalette = myBitmap.Palette
+            For i As Integer = 0 To 255
+                palette.Entries(i) = Color.FromArgb(i, i, i)
+            Next
+            myBitmap.Palette = palette
         Else
             myBitmap = New Bitmap(_Width, _Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
         End If
@@ -112,6 +118,7 @@ Public Class Form1
         ' The bits must be unlocked before Save writes the file.
         myBitmap.UnlockBits(bmpData)
         myBitmap.Save(_path)
+        myBitmap.Dispose()
     End Sub
 
     Private Sub StatusStrip1_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles StatusStrip1.ItemClicked

@@ -1,6 +1,6 @@
 Public Class Form1Tests
 
-    ' Writes a frame through Form1.dataToImg and reads the file back: size and every pixel byte.
+    ' Writes a frame through Form1.dataToImg and reads the file back: size, every pixel byte and, for 8 bits, its gray.
     Private Shared Sub SavesFrame(nBit As Integer, format As PixelFormat)
         Dim width As Integer = 4
         Dim height As Integer = 3
@@ -20,6 +20,12 @@ Public Class Form1Tests
                 Marshal.Copy(bits.Scan0, read, 0, read.Length)
                 saved.UnlockBits(bits)
                 Assert.Equal(data, read)
+                ' An 8-bit frame is monochrome: each byte is a gray level.
+                If nBit = 8 Then
+                    For i As Integer = 0 To data.Length - 1
+                        Assert.Equal(Color.FromArgb(data(i), data(i), data(i)).ToArgb(), saved.GetPixel(i Mod width, i \ width).ToArgb())
+                    Next
+                End If
             End Using
         Finally
             File.Delete(path)
