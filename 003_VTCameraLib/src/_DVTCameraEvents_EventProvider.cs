@@ -35,11 +35,11 @@ namespace VTCameraLib {
                         41,
                         199});
             this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(pCP));
+            this.m_ConnectionPoint = pCP;
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
         
-        public void add_OnDeviceFinishedAE(_DVTCameraEvents_OnDeviceFinishedAEEventHandler değer) {
+        public void add_OnDeviceFinishedAE(_DVTCameraEvents_OnDeviceFinishedAEEventHandler handler) {
             // All add and remove methods lock the same object, because they share the list and the
             // connection point.
             lock (this) {
@@ -54,12 +54,12 @@ namespace VTCameraLib {
                 // The cookie is kept so that remove can Unadvise exactly this connection.
                 this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_OnDeviceFinishedAEDelegate = değer;
+                sinkHelper.m_OnDeviceFinishedAEDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sinkHelper);
             }
         }
         
-        public void remove_OnDeviceFinishedAE(_DVTCameraEvents_OnDeviceFinishedAEEventHandler değer) {
+        public void remove_OnDeviceFinishedAE(_DVTCameraEvents_OnDeviceFinishedAEEventHandler handler) {
             lock (this) {
                 // The list is null before any subscription and after the last removal. Removing in
                 // that state, or removing a handler that was never added, changes nothing.
@@ -74,7 +74,7 @@ namespace VTCameraLib {
                         // skipped. Delegate Equals compares target and method, so a new delegate
                         // for the same method still matches.
                         if (((sinkHelper.m_OnDeviceFinishedAEDelegate != null) 
-                                    && sinkHelper.m_OnDeviceFinishedAEDelegate.Equals(değer))) {
+                                    && sinkHelper.m_OnDeviceFinishedAEDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             // A count of one before RemoveAt means the list is now empty. The
@@ -95,7 +95,7 @@ namespace VTCameraLib {
         /// <summary>
         /// Follows the same steps as add_OnDeviceFinishedAE, for the white balance handler.
         /// </summary>
-        public void add_OnDeviceFinishedAWB(_DVTCameraEvents_OnDeviceFinishedAWBEventHandler değer) {
+        public void add_OnDeviceFinishedAWB(_DVTCameraEvents_OnDeviceFinishedAWBEventHandler handler) {
             lock (this) {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
@@ -104,7 +104,7 @@ namespace VTCameraLib {
                 int cookie = 0;
                 this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_OnDeviceFinishedAWBDelegate = değer;
+                sinkHelper.m_OnDeviceFinishedAWBDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sinkHelper);
             }
         }
@@ -113,14 +113,14 @@ namespace VTCameraLib {
         /// Follows the same steps as remove_OnDeviceFinishedAE. Removing the last handler of any
         /// kind releases the shared connection point.
         /// </summary>
-        public void remove_OnDeviceFinishedAWB(_DVTCameraEvents_OnDeviceFinishedAWBEventHandler değer) {
+        public void remove_OnDeviceFinishedAWB(_DVTCameraEvents_OnDeviceFinishedAWBEventHandler handler) {
             lock (this) {
                 if ((this.m_aEventSinkHelpers != null)) {
                     int len = this.m_aEventSinkHelpers.Count;
                     for (int i = 0; (i < len); i = (i + 1)) {
                         _DVTCameraEvents_SinkHelper sinkHelper = ((_DVTCameraEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                         if (((sinkHelper.m_OnDeviceFinishedAWBDelegate != null) 
-                                    && sinkHelper.m_OnDeviceFinishedAWBDelegate.Equals(değer))) {
+                                    && sinkHelper.m_OnDeviceFinishedAWBDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             if ((len == 1)) {
@@ -138,7 +138,7 @@ namespace VTCameraLib {
         /// <summary>
         /// Follows the same steps as add_OnDeviceFinishedAE, for the snapshot handler.
         /// </summary>
-        public void add_OnDeviceFinishedSnap(_DVTCameraEvents_OnDeviceFinishedSnapEventHandler değer) {
+        public void add_OnDeviceFinishedSnap(_DVTCameraEvents_OnDeviceFinishedSnapEventHandler handler) {
             lock (this) {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
@@ -147,19 +147,19 @@ namespace VTCameraLib {
                 int cookie = 0;
                 this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_OnDeviceFinishedSnapDelegate = değer;
+                sinkHelper.m_OnDeviceFinishedSnapDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sinkHelper);
             }
         }
         
-        public void remove_OnDeviceFinishedSnap(_DVTCameraEvents_OnDeviceFinishedSnapEventHandler değer) {
+        public void remove_OnDeviceFinishedSnap(_DVTCameraEvents_OnDeviceFinishedSnapEventHandler handler) {
             lock (this) {
                 if ((this.m_aEventSinkHelpers != null)) {
                     int len = this.m_aEventSinkHelpers.Count;
                     for (int i = 0; (i < len); i = (i + 1)) {
                         _DVTCameraEvents_SinkHelper sinkHelper = ((_DVTCameraEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                         if (((sinkHelper.m_OnDeviceFinishedSnapDelegate != null) 
-                                    && sinkHelper.m_OnDeviceFinishedSnapDelegate.Equals(değer))) {
+                                    && sinkHelper.m_OnDeviceFinishedSnapDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             if ((len == 1)) {
@@ -177,7 +177,7 @@ namespace VTCameraLib {
         /// <summary>
         /// Follows the same steps as add_OnDeviceFinishedAE, for the triggered frame handler.
         /// </summary>
-        public void add_OnDeviceTrgFrameEvent(_DVTCameraEvents_OnDeviceTrgFrameEventEventHandler değer) {
+        public void add_OnDeviceTrgFrameEvent(_DVTCameraEvents_OnDeviceTrgFrameEventEventHandler handler) {
             lock (this) {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
@@ -186,19 +186,19 @@ namespace VTCameraLib {
                 int cookie = 0;
                 this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_OnDeviceTrgFrameEventDelegate = değer;
+                sinkHelper.m_OnDeviceTrgFrameEventDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sinkHelper);
             }
         }
         
-        public void remove_OnDeviceTrgFrameEvent(_DVTCameraEvents_OnDeviceTrgFrameEventEventHandler değer) {
+        public void remove_OnDeviceTrgFrameEvent(_DVTCameraEvents_OnDeviceTrgFrameEventEventHandler handler) {
             lock (this) {
                 if ((this.m_aEventSinkHelpers != null)) {
                     int len = this.m_aEventSinkHelpers.Count;
                     for (int i = 0; (i < len); i = (i + 1)) {
                         _DVTCameraEvents_SinkHelper sinkHelper = ((_DVTCameraEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                         if (((sinkHelper.m_OnDeviceTrgFrameEventDelegate != null) 
-                                    && sinkHelper.m_OnDeviceTrgFrameEventDelegate.Equals(değer))) {
+                                    && sinkHelper.m_OnDeviceTrgFrameEventDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             if ((len == 1)) {
@@ -216,7 +216,7 @@ namespace VTCameraLib {
         /// <summary>
         /// Follows the same steps as add_OnDeviceFinishedAE, for the continuous frame handler.
         /// </summary>
-        public void add_OnDeviceFrameEvent(_DVTCameraEvents_OnDeviceFrameEventEventHandler değer) {
+        public void add_OnDeviceFrameEvent(_DVTCameraEvents_OnDeviceFrameEventEventHandler handler) {
             lock (this) {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
@@ -225,19 +225,19 @@ namespace VTCameraLib {
                 int cookie = 0;
                 this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_OnDeviceFrameEventDelegate = değer;
+                sinkHelper.m_OnDeviceFrameEventDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sinkHelper);
             }
         }
         
-        public void remove_OnDeviceFrameEvent(_DVTCameraEvents_OnDeviceFrameEventEventHandler değer) {
+        public void remove_OnDeviceFrameEvent(_DVTCameraEvents_OnDeviceFrameEventEventHandler handler) {
             lock (this) {
                 if ((this.m_aEventSinkHelpers != null)) {
                     int len = this.m_aEventSinkHelpers.Count;
                     for (int i = 0; (i < len); i = (i + 1)) {
                         _DVTCameraEvents_SinkHelper sinkHelper = ((_DVTCameraEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                         if (((sinkHelper.m_OnDeviceFrameEventDelegate != null) 
-                                    && sinkHelper.m_OnDeviceFrameEventDelegate.Equals(değer))) {
+                                    && sinkHelper.m_OnDeviceFrameEventDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             if ((len == 1)) {
@@ -255,7 +255,7 @@ namespace VTCameraLib {
         /// <summary>
         /// Follows the same steps as add_OnDeviceFinishedAE, for the device state handler.
         /// </summary>
-        public void add_OnDeviceEvents(_DVTCameraEvents_OnDeviceEventsEventHandler değer) {
+        public void add_OnDeviceEvents(_DVTCameraEvents_OnDeviceEventsEventHandler handler) {
             lock (this) {
                 if ((this.m_ConnectionPoint == null)) {
                     this.Init();
@@ -264,19 +264,19 @@ namespace VTCameraLib {
                 int cookie = 0;
                 this.m_ConnectionPoint.Advise(sinkHelper, out cookie);
                 sinkHelper.m_dwCookie = cookie;
-                sinkHelper.m_OnDeviceEventsDelegate = değer;
+                sinkHelper.m_OnDeviceEventsDelegate = handler;
                 this.m_aEventSinkHelpers.Add(sinkHelper);
             }
         }
         
-        public void remove_OnDeviceEvents(_DVTCameraEvents_OnDeviceEventsEventHandler değer) {
+        public void remove_OnDeviceEvents(_DVTCameraEvents_OnDeviceEventsEventHandler handler) {
             lock (this) {
                 if ((this.m_aEventSinkHelpers != null)) {
                     int len = this.m_aEventSinkHelpers.Count;
                     for (int i = 0; (i < len); i = (i + 1)) {
                         _DVTCameraEvents_SinkHelper sinkHelper = ((_DVTCameraEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                         if (((sinkHelper.m_OnDeviceEventsDelegate != null) 
-                                    && sinkHelper.m_OnDeviceEventsDelegate.Equals(değer))) {
+                                    && sinkHelper.m_OnDeviceEventsDelegate.Equals(handler))) {
                             this.m_aEventSinkHelpers.RemoveAt(i);
                             this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                             if ((len == 1)) {
