@@ -2,8 +2,6 @@ using System;
 using System.Drawing;
 using System.Windows.Forms;
 
-using TelsaZo;
-
 namespace TelsaZo
 {
     public partial class MainForm : Form
@@ -34,8 +32,7 @@ namespace TelsaZo
 
         public void RefEditBox()
         {
-            CapInfoStruct CapInfo = new CapInfoStruct();
-            CapInfo = m_Camera.GetCapInfo();
+            CapInfoStruct CapInfo = m_Camera.GetCapInfo();
             EDIT_RED.Value = m_Camera.m_nR;
             EDIT_GREEN.Value = m_Camera.m_nG;
             EDIT_BLUE.Value = m_Camera.m_nB;
@@ -63,8 +60,7 @@ namespace TelsaZo
         {
             m_Camera = new CVT_Camera(VIEW_WINDOWS.Handle);
 
-            CapInfoStruct CapInfo = new CapInfoStruct();
-            CapInfo = m_Camera.GetCapInfo();
+            CapInfoStruct CapInfo = m_Camera.GetCapInfo();
 
             int nResolutionNum = 0;
             m_translate = true;
@@ -73,7 +69,7 @@ namespace TelsaZo
             // handler never runs from here.
             if (m_Camera.m_Resolution != null)
             {
-                nResolutionNum = (int)m_Camera.m_Resolution.Length;
+                nResolutionNum = m_Camera.m_Resolution.Length;
             }
 
             for (int i = 0; i < nResolutionNum; i++)
@@ -255,8 +251,7 @@ namespace TelsaZo
             }
             m_Camera.VideoAutoSize(false);
 
-            CapInfoStruct CapInfo = new CapInfoStruct();
-            CapInfo = m_Camera.GetCapInfo();
+            CapInfoStruct CapInfo = m_Camera.GetCapInfo();
 
             // The new maxima come before the values, which NumericUpDown requires to fit them. On
             // VTCCD140C, Offset X keeps its AD range and Offset Y stays hidden, as Load set them.
@@ -346,8 +341,7 @@ namespace TelsaZo
 
         private void timer_Tick(object sender, EventArgs e)
         {
-            float Value = 0;
-            Value = m_Camera.GetFrameRate();
+            float Value = m_Camera.GetFrameRate();
             // Three decimals, for example 29.97 is shown as "29.970". The separator follows the
             // current culture.
             FRAME_RATE.Text = Value.ToString("0.000");
