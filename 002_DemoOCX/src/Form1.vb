@@ -21,17 +21,17 @@ Public Class Form1
         Dim i As Long
         Dim lWidth As Long = 1280
         Dim lHeight As Long = 1024
-        Dim _nBit As Long
+        Dim lBufferSize As Long
         Dim lHeightDpi As Long
         Dim lWidthDpi As Long
         Dim lLength As Long
         ' Room for a 1280x1024 24-bit frame plus 512 bytes: 1,310,720 × 3 + 512 = 3,932,672. ReDim
         ' takes the upper bound, so each buffer holds one byte more. Marshal.Copy throws if a
         ' frame needs more than this.
-        _nBit = lWidth * lHeight * 3 + 512
-        ReDim Buffer1(_nBit)
-        ReDim Buffer2(_nBit)
-        ReDim Buffer3(_nBit)
+        lBufferSize = lWidth * lHeight * 3 + 512
+        ReDim Buffer1(lBufferSize)
+        ReDim Buffer2(lBufferSize)
+        ReDim Buffer3(lBufferSize)
 
         ' Each control is bound to its own device index, 0 to 2.
         AxVTCamera1.SelectDevice(0)
